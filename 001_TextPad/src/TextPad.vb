@@ -591,6 +591,10 @@ Imports TextPad.Module1
         dlgFind.TextToFind = textToFind
         dlgFind.MatchCase = RichTextBoxFinds.None
         dlgFind.ShowDialog(Me)
+        If dlgFind.TextToFind = "" Then
+            SetTextSelection()
+            Exit Sub
+        End If
         Dim start As Object = rtfBox.SelectionStart + 1
         ' The search starts one character after the caret, so text already selected when the
         ' dialog opened is passed over and the next occurrence is found. Find returns the match's
@@ -602,6 +606,8 @@ Imports TextPad.Module1
             SetTextSelection()
         Else
             rtfBox.Select()
+            ' Mono's Find returns the index without selecting the match.
+            rtfBox.Select(length, dlgFind.TextToFind.Length)
         End If
     End Sub
 #End Region
