@@ -31,16 +31,16 @@ Module Ui
     ''' <summary>Runs act; each modal form that opens meanwhile gets the next answer. Returns their captions.</summary>
     Public Function Answering(act As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
         Dim captions As New List(Of String)
-        Dim main As Form = Application.OpenForms(0)
+        Dim answered As New List(Of Form) From {Application.OpenForms(0)}
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f IsNot main AndAlso f.Visible AndAlso captions.Count < answers.Length Then
-                                           captions.Add(f.Text)
-                                           answers(captions.Count - 1)(f)
-                                           Exit For
-                                       End If
-                                   Next
+                                   Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Visible)
+                                   If answered.Contains(f) OrElse captions.Count = answers.Length Then Return
+                                   answered.Add(f)
+                                   captions.Add(f.Text)
+                                   ' Posted, so that a box the answer itself opens gets the next tick.
+                                   Dim answer = answers(captions.Count - 1)
+                                   f.BeginInvoke(New Action(Sub() answer(f)))
                                End Sub
         timer.Start()
         act()
@@ -59,6 +59,17 @@ Module Ui
                    combos(0).SelectedIndex = filterIndex - 1
                    combos(1).Text = path
                    Press(button)(f)
+               End Sub
+    End Function
+
+    ''' <summary>Clicks the colour dialog's base colour of that name, then OK.</summary>
+    Public Function PickColor(name As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                   Dim cells = f.Controls.Cast(Of Control)().First(Function(c) c.GetType().Name = "BaseColorControl").Controls.Cast(Of Control)()
+                   Dim cell = cells.First(Function(c) c.GetType().GetField("internalcolor", flags)?.GetValue(c).Name = name)
+                   GetType(Control).GetMethod("OnClick", flags).Invoke(cell, {EventArgs.Empty})
+                   Press("OK")(f)
                End Sub
     End Function
 

@@ -1240,6 +1240,8 @@ Imports TextPad.Module1
 
 #Region "Validating"
     Private Sub cboFontSize_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cboFontSize.Validating
+        ' A mixed selection leaves the combo empty, and Mono validates it when the form closes.
+        If cboFontSize.Text = "" Then Exit Sub
         Try
             ' CInt accepts any numeric text and rounds it, so "10.5" gives 10 and "11.5" gives 12.
             ' Other text throws, and cancelling keeps focus in the combo until a valid size is
