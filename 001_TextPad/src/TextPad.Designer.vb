@@ -112,10 +112,6 @@ Partial Class TextPad
         '
         Me.ImgLstIndentSigns.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16)})
         '
-        'ImgLstWordWrap
-        '
-        Me.ImgLstWordWrap.ImageSize = New System.Drawing.Size(16, 16)
-        '
         'LblTitle
         '
         Me.LblTitle.Location = New System.Drawing.Point(8, 4)
