@@ -99,7 +99,7 @@ Public Class FormatTests
     Public Sub BulletsAndIndentKeepTheSelectionAndTheSignSwitchesItsTooltip()
         Dim form = Formatted()
         Dim box = Page(form)
-        Dim tips = CType(form.Controls.Find("TextPad1", False)(0), TextPad.TextPad)
+        Dim tips = Find(Of TextPad.TextPad)(form, "TextPad1")
         box.Select(1, 3)
         Click(form, "btnBullets")
         Click(form, "btnIndentIncrease")
@@ -133,7 +133,7 @@ Public Class FormatTests
         Dim form = Formatted()
         Dim box = Page(form)
         Dim told = 0
-        AddHandler CType(form.Controls.Find("TextPad1", False)(0), TextPad.TextPad).OnSelectionChangedTextPad, Sub() told += 1
+        AddHandler Find(Of TextPad.TextPad)(form, "TextPad1").OnSelectionChangedTextPad, Sub() told += 1
         box.Select(0, 2)
         box.SelectionAlignment = HorizontalAlignment.Center
         box.Select(0, 1)

@@ -1,8 +1,4 @@
 Public Class WindowTests
-    Private Shared Function Pad(form As Form) As TextPad.TextPad
-        Return CType(form.Controls.Find("TextPad1", False)(0), TextPad.TextPad)
-    End Function
-
     <Fact>
     Public Sub StartShowsUntitledPageAtFullZoom()
         Dim form = Start()
@@ -25,7 +21,7 @@ Public Class WindowTests
         Assert.Equal({"Textpad"}, Answering(Sub() Click(form, "btnExit"), Press("No"), Press("OK")))
         Assert.True(form.IsDisposed)
         form = Start()
-        Pad(form).DoExit()
+        Find(Of TextPad.TextPad)(form, "TextPad1").DoExit()
         Assert.True(form.IsDisposed)
     End Sub
 
@@ -45,7 +41,7 @@ Public Class WindowTests
     <Fact>
     Public Sub HostSettingsReachTheTitlePageButtonsAndText()
         Dim form = Start()
-        With Pad(form)
+        With Find(Of TextPad.TextPad)(form, "TextPad1")
             .FileName = "σημειώσεις"
             .BackColorPaper = Drawing.Color.LightYellow
             .EnableMaximizeButton = False
