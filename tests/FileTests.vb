@@ -56,6 +56,8 @@ Public Class FileTests
         Dim box = Page(form)
         Assert.Equal({"Textpad"}, Answering(Sub() Click(form, "btnNew"), Press("Cancel")))
         Assert.Equal("draft", box.Text)
+        Assert.Equal({"Textpad", "Αποθήκευση εγγράφου"}, Answering(Sub() Click(form, "btnNew"), Press("Yes"), Press("Cancel")))
+        Assert.Equal("draft", box.Text)
         Answering(Sub() Click(form, "btnNew"), Press("No"))
         Assert.Equal("", box.Text)
         Assert.Equal("Ανώνυμο - TextPad", Find(Of Label)(form, "LblTitle").Text)
@@ -67,6 +69,10 @@ Public Class FileTests
         Assert.Equal("", box.Text)
         box.SelectedText = "again"
         Answering(Sub() Click(form, "btnSaveAs"), PickFile(saved, 2, "Save"), Press("OK"))
+        box.SelectedText = " more"
+        Assert.Equal({"Textpad"}, Answering(Sub() Click(form, "btnNew"), Press("Cancel")))
+        Click(form, "btnSave")
+        Assert.Equal("again more", IO.File.ReadAllText(saved))
         Assert.Empty(Answering(Sub() Click(form, "btnNew"), Press("Cancel")))
         Assert.Equal("", box.Text)
         form.Close()

@@ -19,6 +19,8 @@ Public Class FindTests
         box.Select(0, 0)
         Dim captions = Answering(Sub() Click(form, "btnFind"), Search("WORLD", True), Press("OK"))
         Assert.Equal("Εύρεση", captions(1))
+        Answering(Sub() Click(form, "btnFind"), Search("hello", False))
+        Assert.Equal({0, 5}, {box.SelectionStart, box.SelectionLength})
         form.Close()
     End Sub
 

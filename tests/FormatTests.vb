@@ -66,6 +66,10 @@ Public Class FormatTests
         Assert.Equal(FontStyle.Italic Or FontStyle.Underline, box.SelectionFont.Style)
         Assert.Equal(FlatStyle.Standard, Find(Of Button)(form, "btnBold").FlatStyle)
         Assert.Equal(2, box.SelectionLength)
+        box.Select(1, 3)
+        Click(form, "btnBold")
+        Dim first = FontAt(box, 1), last = FontAt(box, 3)
+        Assert.Equal({last.Name, "10", "Regular"}, {first.Name, first.Size.ToString(), first.Style.ToString()})
         form.Close()
     End Sub
 

@@ -47,7 +47,8 @@ Imports TextPad.Module1
 
     ''' <summary>
     ''' IsFirstTime flags hold off the font combos until OnLoad. ChangedByUser flags hold them off
-    ''' while the toolbar mirrors the selection. IsSaved records a save since the last New or Open.
+    ''' while the toolbar mirrors the selection. IsSaved is cleared by New and Open; a save clears
+    ''' Modified instead, so edits made after it ask to be saved again.
     ''' </summary>
     Private Structure Switches
         Dim IsSaved As Boolean
@@ -389,8 +390,8 @@ Imports TextPad.Module1
 
 #Region "New"
     Private Sub DoNew()
-        ' Asks only when the text changed and IsSaved is False. IsSaved is set by a successful
-        ' save and cleared by New and Open.
+        ' Asks only when the text changed since the last New, Open or successful save, which
+        ' clears Modified.
         If rtfBox.Modified = True And _Switches.IsSaved = False Then
             If AskForSave() = False Then Exit Sub
         End If
@@ -449,8 +450,7 @@ Imports TextPad.Module1
 
 #Region "Save"
     Private Sub DoSave()
-        ' Nothing is written when the box reports no change. Modified is left set here, and
-        ' IsSaved records the save.
+        ' Nothing is written when the box reports no change. A successful save clears Modified.
         If rtfBox.Modified = False Then Exit Sub
         ' An untitled document is recognised only by its name equalling the placeholder. It goes
         ' through Save As to get a path and a format.
@@ -465,7 +465,7 @@ Imports TextPad.Module1
                 Else
                     rtfBox.SaveFile(_FileNameWithPath, RichTextBoxStreamType.PlainText)
                 End If
-                _Switches.IsSaved = True
+                rtfBox.Modified = False
             Catch ex As Exception
                 MsgBox("Δεν μπορώ να αποθηκεύσω στο αρχείο " & _FileName & vbCrLf & ex.Message, _
                     MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation, "Αποθήκευση αρχείου")
@@ -476,7 +476,6 @@ Imports TextPad.Module1
 
 #Region "SaveAs"
     Private Sub DoSaveAs()
-        If rtfBox.Modified = False Then Exit Sub
         Dim dialogSaveAs As SaveFileDialog = New SaveFileDialog()
         Try
             With dialogSaveAs
@@ -505,7 +504,7 @@ Imports TextPad.Module1
                     _FileNameWithPath = .FileName
                     _FileName = GetFileNameNoPath(.FileName)
                     SetTextPadTitle()
-                    _Switches.IsSaved = True
+                    rtfBox.Modified = False
                 Else
                     _nbrSavesAs = _nbrSavesAs - 1
                 End If
@@ -591,15 +590,16 @@ Imports TextPad.Module1
         dlgFind.TextToFind = textToFind
         dlgFind.MatchCase = RichTextBoxFinds.None
         dlgFind.ShowDialog(Me)
+        dlgFind.Dispose()
         If dlgFind.TextToFind = "" Then
             SetTextSelection()
             Exit Sub
         End If
-        Dim start As Object = rtfBox.SelectionStart + 1
-        ' The search starts one character after the caret, so text already selected when the
-        ' dialog opened is passed over and the next occurrence is found. Find returns the match's
-        ' start index or -1. On success it has already selected the match, so the old selection is
-        ' not restored.
+        Dim start As Object = rtfBox.SelectionStart + IIf(rtfBox.SelectionLength > 0, 1, 0)
+        ' The search starts one character after the start of a selection, so text already
+        ' selected when the dialog opened is passed over and the next occurrence is found. With
+        ' no selection it starts at the caret. Find returns the match's start index or -1. On
+        ' success it has already selected the match, so the old selection is not restored.
         Dim length As Integer = rtfBox.Find(dlgFind.TextToFind, CInt(start), (dlgFind.MatchCase Or dlgFind.WholeWord))
         If (length < 0) Then
             MsgBox("Δεν βρέθηκε", Microsoft.VisualBasic.MsgBoxStyle.OKOnly + Microsoft.VisualBasic.MsgBoxStyle.Information, "Εύρεση")
@@ -671,11 +671,12 @@ Imports TextPad.Module1
         Else
             ' SelectionFont is Nothing when the selection mixes fonts. This branch builds one font
             ' from the family and size combos and applies it Regular to the whole selection, so
-            ' the mixed fonts are replaced and bold is cleared.
+            ' the mixed fonts are replaced and bold is cleared. A mixed selection leaves the combos
+            ' empty, and the page's own family and size stand in for them.
             GetTextSelection()
-            Dim myFontItem As Object = cboFonts.SelectedItem
+            Dim myFontItem As Object = IIf(cboFonts.SelectedItem Is Nothing, rtfBox.Font.Name, cboFonts.SelectedItem)
             Dim newFont As System.Drawing.Font = New Font(myFontItem.ToString, _
-            CSng(cboFontSize.Text), FontStyle.Regular)
+            CSng(IIf(cboFontSize.Text = "", rtfBox.Font.Size, cboFontSize.Text)), FontStyle.Regular)
             SetFontStyle(newFont, FontStyle.Regular, "Bold")
             DisplayStyleButton(btnBold, ButtonPushStateEnum.Normal)
             SetTextSelection()
@@ -856,8 +857,8 @@ Imports TextPad.Module1
     End Function
 
     ''' <summary>
-    ''' Returns False only on Cancel, which stops the caller. No continues without saving. Yes runs
-    ''' DoSave, which opens Save As for an untitled document.
+    ''' Returns False on Cancel, which stops the caller. No continues without saving. Yes runs
+    ''' DoSave, which opens Save As for an untitled document, and continues only once it saved.
     ''' </summary>
     Private Function AskForSave() As Boolean
         Select Case MsgBox("Να αποθηκευτούν οι αλλαγές;", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Textpad")
@@ -867,7 +868,7 @@ Imports TextPad.Module1
                 Return True
             Case MsgBoxResult.Yes
                 DoSave()
-                Return True
+                Return Not rtfBox.Modified
         End Select
     End Function
 #End Region
@@ -1150,7 +1151,7 @@ Imports TextPad.Module1
             ' selection. A mixed selection leaves the combo empty.
             Dim selectedSize As Integer = CType(currentFont.SizeInPoints, Integer)
             Dim selectedSizeStr As String = selectedSize.ToString
-            Dim indexFromList As Integer = cboFontSize.FindString(selectedSizeStr)
+            Dim indexFromList As Integer = cboFontSize.FindStringExact(selectedSizeStr)
             If indexFromList > -1 Then
                 cboFontSize.SelectedIndex = indexFromList
             Else

@@ -41,14 +41,15 @@ Partial Public Class frmFind
 
     Private Sub frmFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtFind.Text = _TextToFind
+        ' Only Find hands a text back, so closing from the title bar is no search either.
+        _TextToFind = ""
         ' Preselecting the previous text lets typing a new term replace it at once.
         txtFind.Select()
         txtFind.SelectAll()
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        ' Clearing lets the caller treat an empty TextToFind as no search; closing from the title
-        ' bar skips this and keeps the preset text.
+        ' Clearing lets the caller treat an empty TextToFind as no search.
         _TextToFind = ""
         Close()
     End Sub
