@@ -595,19 +595,19 @@ Imports TextPad.Module1
             SetTextSelection()
             Exit Sub
         End If
-        Dim start As Object = rtfBox.SelectionStart + IIf(rtfBox.SelectionLength > 0, 1, 0)
+        Dim start As Integer = rtfBox.SelectionStart + IIf(rtfBox.SelectionLength > 0, 1, 0)
         ' The search starts one character after the start of a selection, so text already
         ' selected when the dialog opened is passed over and the next occurrence is found. With
         ' no selection it starts at the caret. Find returns the match's start index or -1. On
         ' success it has already selected the match, so the old selection is not restored.
-        Dim length As Integer = rtfBox.Find(dlgFind.TextToFind, CInt(start), (dlgFind.MatchCase Or dlgFind.WholeWord))
-        If (length < 0) Then
+        Dim matchStart As Integer = rtfBox.Find(dlgFind.TextToFind, start, (dlgFind.MatchCase Or dlgFind.WholeWord))
+        If (matchStart < 0) Then
             MsgBox("Δεν βρέθηκε", Microsoft.VisualBasic.MsgBoxStyle.OKOnly + Microsoft.VisualBasic.MsgBoxStyle.Information, "Εύρεση")
             SetTextSelection()
         Else
             rtfBox.Select()
             ' Mono's Find returns the index without selecting the match.
-            rtfBox.Select(length, dlgFind.TextToFind.Length)
+            rtfBox.Select(matchStart, dlgFind.TextToFind.Length)
         End If
     End Sub
 #End Region
