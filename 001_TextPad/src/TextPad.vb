@@ -722,11 +722,11 @@ Imports TextPad.Module1
 #Region "SetFont"
     Private Sub DoFontColor()
         GetTextSelection()
-        Dim dlgFont As ColorDialog = New ColorDialog()
-        dlgFont.Color = rtfBox.SelectionColor
-        If dlgFont.ShowDialog() = Windows.Forms.DialogResult.OK _
-                    And dlgFont.Color.Equals(rtfBox.SelectionColor) = False Then
-            rtfBox.SelectionColor = dlgFont.Color
+        Dim dlgColor As ColorDialog = New ColorDialog()
+        dlgColor.Color = rtfBox.SelectionColor
+        If dlgColor.ShowDialog() = Windows.Forms.DialogResult.OK _
+                    And dlgColor.Color.Equals(rtfBox.SelectionColor) = False Then
+            rtfBox.SelectionColor = dlgColor.Color
         End If
         SetTextSelection()
     End Sub
