@@ -879,10 +879,10 @@ Imports TextPad.Module1
     Public Function LoadFonts() As Boolean
         Try
             Dim fonts As System.Drawing.Text.InstalledFontCollection = New System.Drawing.Text.InstalledFontCollection
-            Dim fontCount As System.Drawing.FontFamily()
-            fontCount = fonts.Families
+            Dim fontFamilies As System.Drawing.FontFamily()
+            fontFamilies = fonts.Families
             cboFonts.Items.Clear()
-            For Each fontSingle As FontFamily In fontCount
+            For Each fontSingle As FontFamily In fontFamilies
                 cboFonts.Items.Add(fontSingle.Name)
             Next
             ' FindString matches by prefix, so the first family starting with "Arial" is chosen.
