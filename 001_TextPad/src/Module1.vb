@@ -5,7 +5,7 @@ Module Module1
     ''' whole string returns.
     ''' </summary>
     Public Function GetFileNameNoPath(ByVal fname As String) As String
-        Dim DownIt As Boolean = False
+        Dim FoundBackslash As Boolean = False
         Dim I As Integer
         Dim fn As String
         Dim f As String = ""
@@ -13,13 +13,13 @@ Module Module1
         t = fname.Length()
         If t = 0 Then Return ""
         I = t - 1
-        While I >= 0 And DownIt = False
+        While I >= 0 And FoundBackslash = False
             fn = fname.Substring(I, 1)
             If fn <> "\" Then
                 f = fn & f
                 I = I - 1
             Else
-                DownIt = True
+                FoundBackslash = True
             End If
         End While
         Return f
