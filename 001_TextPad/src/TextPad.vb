@@ -12,7 +12,7 @@ Imports TextPad.Module1
 
     Private _FileNameWithPath As String
     Private _FileExt As String
-    Private _nbrSavesAs
+    Private _nbrSavesAs As Integer
 
     Private _Switches As Switches
     Private _ButtonPushState As ButtonPushStateEnum
@@ -24,8 +24,8 @@ Imports TextPad.Module1
     ''' Step and limits are in pixels, the unit of SelectionIndent and SelectionRightIndent.
     ''' </summary>
     Private _IndentStep As Integer = 20
-    Private _IndentLeftLimit = 10
-    Private _IndentRightLimit = 10
+    Private _IndentLeftLimit As Integer = 10
+    Private _IndentRightLimit As Integer = 10
 #End Region
 
 #Region "Events"
