@@ -1247,7 +1247,7 @@ Imports TextPad.Module1
             ' CInt accepts any numeric text and rounds it, so "10.5" gives 10 and "11.5" gives 12.
             ' Other text throws, and cancelling keeps focus in the combo until a valid size is
             ' typed.
-            Dim lngSize As Object = CInt(cboFontSize.Text)
+            Dim fontSize As Integer = CInt(cboFontSize.Text)
             e.Cancel = False
         Catch
             MsgBox("Δεν δώσατε έγκυρο μέγεθος", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation, "Μέγεθος γραμμάτων")
